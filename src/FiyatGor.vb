@@ -108,8 +108,8 @@ Public Class FiyatGor
         If gr <> "0" Then
             FIYAT_AD.EditValue = CLng(gr)
         End If
-        If IO.File.Exists(Application.StartupPath & "\LOGO.JPG") Then
-            LOGO.Image = Image.FromFile(Application.StartupPath & "\LOGO.jpg")
+        If IO.File.Exists(IO.Path.Combine(Application.StartupPath, "LOGO.JPG")) Then
+            LOGO.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "LOGO.JPG"))
         End If
     End Sub
     Sub SetSoureTable()

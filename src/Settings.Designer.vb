@@ -51,3 +51,19 @@ Partial Friend NotInheritable Class Settings
         End Get
     End Property
 End Class
+
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>
+        Friend ReadOnly Property Settings() As Global.fiyatGor.Settings
+            Get
+                Return Global.fiyatGor.Settings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
