@@ -119,15 +119,15 @@ Namespace DevExpress.XtraEditors
         End Function
 
         ''' <summary>
-        ''' Lists each row by its visible columns.
+        ''' Lists each row by its visible columns before the list can open.
         ''' </summary>
-        Protected Overrides Sub OnDropDown(e As EventArgs)
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Items.Clear()
             Dim gorunen = Properties.Columns.FindAll(Function(k) k.Visible)
             For Each satir As DataRow In Properties.Satirlar()
                 Items.Add(String.Join(" ", gorunen.ConvertAll(Function(k) satir(k.FieldName).ToString)))
             Next
-            MyBase.OnDropDown(e)
+            MyBase.OnMouseDown(e)
         End Sub
 
         Protected Overrides Sub OnSelectionChangeCommitted(e As EventArgs)

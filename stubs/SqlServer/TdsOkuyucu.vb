@@ -1,0 +1,113 @@
+' Stands in for Microsoft SQL Server: reads what the client sends in a TDS message.
+Public Class TdsOkuyucu
+    Private ReadOnly _b As Byte()
+    Public Konum As Integer
+
+    Public Sub New(b As Byte())
+        _b = b
+    End Sub
+
+    Public ReadOnly Property Bitti As Boolean
+        Get
+            Return Konum >= _b.Length
+        End Get
+    End Property
+
+    Public Function Bayt() As Byte
+        Konum += 1
+        Return _b(Konum - 1)
+    End Function
+
+    Public Function U16() As Integer
+        Konum += 2
+        Return BitConverter.ToUInt16(_b, Konum - 2)
+    End Function
+
+    Public Function I32() As Integer
+        Konum += 4
+        Return BitConverter.ToInt32(_b, Konum - 4)
+    End Function
+
+    Public Function I64() As Long
+        Konum += 8
+        Return BitConverter.ToInt64(_b, Konum - 8)
+    End Function
+
+    Public Function Baytlar(n As Integer) As Byte()
+        Konum += n
+        Return _b.Skip(Konum - n).Take(n).ToArray
+    End Function
+
+    Public Function Metin(karakter As Integer) As String
+        Return Encoding.Unicode.GetString(Baytlar(karakter * 2))
+    End Function
+
+    ''' <summary>
+    ''' Skips ALL_HEADERS, which starts with its own total length.
+    ''' </summary>
+    Public Sub BasliklariAtla()
+        Konum += BitConverter.ToInt32(_b, Konum)
+    End Sub
+
+    ''' <summary>
+    ''' Reads a TYPE_INFO and then a value of that type, as an RPC parameter carries it.
+    ''' </summary>
+    Public Function TurluDeger() As Object
+        Dim tur = Bayt()
+        Select Case tur
+            Case &H26, &H68, &H6D, &H6F
+                Bayt()
+                Dim n = Bayt()
+                If n = 0 Then Return DBNull.Value
+                Dim b = Baytlar(n)
+                Select Case tur
+                    Case &H68 : Return b(0) <> 0
+                    Case &H6D : Return If(n = 4, CDbl(BitConverter.ToSingle(b, 0)), BitConverter.ToDouble(b, 0))
+                    Case &H6F
+                        If n = 4 Then Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(b, 0)).AddMinutes(BitConverter.ToUInt16(b, 2))
+                        Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, 4) / 0.3))
+                    Case Else
+                        Select Case n
+                            Case 1 : Return CInt(b(0))
+                            Case 2 : Return CInt(BitConverter.ToInt16(b, 0))
+                            Case 4 : Return BitConverter.ToInt32(b, 0)
+                            Case Else : Return BitConverter.ToInt64(b, 0)
+                        End Select
+                End Select
+            Case &H6A, &H6C
+                Bayt()
+                Bayt()
+                Dim olcek = Bayt()
+                Dim n = Bayt()
+                If n = 0 Then Return DBNull.Value
+                Dim isaret = Bayt()
+                Dim m = Baytlar(n - 1).Concat(New Byte(15) {}).ToArray
+                Return New Decimal(BitConverter.ToInt32(m, 0), BitConverter.ToInt32(m, 4), BitConverter.ToInt32(m, 8), isaret = 0, olcek)
+            Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
+                Dim enBuyuk = U16()
+                If tur <> &HA5 AndAlso tur <> &HAD Then Baytlar(5)
+                Dim b As Byte()
+                If enBuyuk = &HFFFF Then
+                    If I64() = -1 Then Return DBNull.Value
+                    Dim parcalar As New List(Of Byte)
+                    Do
+                        Dim n = I32()
+                        If n = 0 Then Exit Do
+                        parcalar.AddRange(Baytlar(n))
+                    Loop
+                    b = parcalar.ToArray
+                Else
+                    Dim n = U16()
+                    If n = &HFFFF Then Return DBNull.Value
+                    b = Baytlar(n)
+                End If
+                Select Case tur
+                    Case &HE7, &HEF : Return Encoding.Unicode.GetString(b)
+                    Case &HA7, &HAF : Return Encoding.Latin1.GetString(b)
+                    Case Else : Return b
+                End Select
+            Case Else
+                Throw New NotSupportedException("TDS type " & tur.ToString("X2") & " is not supported.")
+        End Select
+    End Function
+End Class
