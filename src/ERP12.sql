@@ -53,6 +53,16 @@ CREATE TABLE ETIKET (
     FIYAT DECIMAL(18,2)
 );
 
+-- Label designs, one for each label button (its Tag is the ID): how many labels go across
+-- and down a page, and whether the page is landscape.
+CREATE TABLE DIZAYN (
+    ID INT PRIMARY KEY,
+    AD VARCHAR(50) NOT NULL,
+    SUTUN INT NOT NULL,
+    SATIR INT NOT NULL,
+    YATAY TINYINT(1) NOT NULL DEFAULT 0
+);
+
 DELIMITER //
 
 -- The product of a barcode in a price list.
@@ -87,7 +97,24 @@ BEGIN
     DEALLOCATE PREPARE komut;
 END //
 
+-- A label design.
+CREATE PROCEDURE DIZAYN_GETIR(IN ID INT)
+BEGIN
+    SELECT D.ID, D.AD, D.SUTUN, D.SATIR, D.YATAY FROM DIZAYN D WHERE D.ID = ID;
+END //
+
+-- The labels that a PC wrote, in the order they were written.
+CREATE PROCEDURE ETIKET_GETIR(IN PC_ID INT)
+BEGIN
+    SELECT E.BARKOD, E.AD, E.FIYAT FROM ETIKET E WHERE E.PC_ID = PC_ID ORDER BY E.IND;
+END //
+
 DELIMITER ;
+
+INSERT INTO DIZAYN (ID, AD, SUTUN, SATIR, YATAY) VALUES
+    (27, 'Raf etiketi', 3, 8, 0), (28, 'Raf etiketi yatay', 4, 5, 1), (29, '4''lü ürün etiketi', 2, 2, 0),
+    (30, 'Vizyon 1', 1, 1, 0), (31, 'Vizyon 2', 1, 2, 0), (32, 'Vizyon 4', 2, 2, 0),
+    (33, 'Vizyon 4 yatay', 2, 2, 1), (34, 'Vizyon 6', 2, 3, 0);
 
 INSERT INTO STOK_FIYAT_AD (ID, AD) VALUES (1, 'Perakende'), (2, 'Toptan');
 INSERT INTO STOK_STOK (ID, AD) VALUES (1, 'Çay 1 kg'), (2, 'Şeker 1 kg'), (3, 'Kahve 250 g');

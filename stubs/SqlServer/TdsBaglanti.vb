@@ -1,12 +1,14 @@
 ' Stands in for Microsoft SQL Server: one client's TDS session, carried out on a MariaDB connection
 ' that opens with the login's user, password and database.
 Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
 
 Public Class TdsBaglanti
     Private ReadOnly _istemci As TcpClient
     Private ReadOnly _akis As NetworkStream
     Private _paketBoyu As Integer = 4096
     Private _maria As MySqlConnection
+    Private _topluTablo As String
 
     Public Sub New(istemci As TcpClient)
         _istemci = istemci
@@ -24,6 +26,7 @@ Public Class TdsBaglanti
                     Case &H10 : If Not Giris(veri) Then Exit Do
                     Case &H1 : Toplu(veri)
                     Case &H3 : Rpc(veri)
+                    Case &H7 : TopluYukle(veri)
                     Case Else
                         Dim y As New TdsYazici
                         y.Done(&HFD, &H20, 0, 0)
@@ -151,7 +154,22 @@ Public Class TdsBaglanti
         o.BasliklariAtla()
         Dim sql = Encoding.Unicode.GetString(veri, o.Konum, veri.Length - o.Konum)
         Dim y As New TdsYazici
-        Calistir(New MySqlCommand(sql, _maria), y, &HFD)
+        Dim komut As New MySqlCommand(sql, _maria)
+        Dim ilk = Regex.Match(sql, "^select @@trancount; SET FMTONLY ON select \* from (.+?) SET FMTONLY OFF", RegexOptions.IgnoreCase)
+        If ilk.Success Then
+            ' SqlBulkCopy's first batch: the transaction count, the table's columns with no rows,
+            ' and a collation row for each column.
+            Dim tablo = Ad(ilk.Groups(1).Value)
+            komut.CommandText = "SELECT 0; SELECT * FROM " & Tirnakla(tablo) & " LIMIT 0; SELECT ORDINAL_POSITION, COLUMN_NAME, CAST(NULL AS CHAR), CAST(NULL AS CHAR) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @tablo ORDER BY ORDINAL_POSITION"
+            komut.Parameters.AddWithValue("@tablo", tablo)
+        ElseIf sql.StartsWith("insert bulk ", StringComparison.OrdinalIgnoreCase) Then
+            ' The rows follow in a bulk-load message, into this table.
+            _topluTablo = Ad(sql.Substring(12, sql.IndexOf(" (") - 12))
+            y.Done(&HFD, 0, 0, 0)
+            Gonder(y)
+            Return
+        End If
+        Calistir(komut, y, &HFD)
         Gonder(y)
     End Sub
 
@@ -163,7 +181,7 @@ Public Class TdsBaglanti
         Dim o As New TdsOkuyucu(veri)
         o.BasliklariAtla()
         Dim ad = o.Metin(o.U16())
-        ad = ad.Split("."c).Last.Trim("["c, "]"c)
+        ad = TdsBaglanti.Ad(ad)
         o.U16()
         Dim gelen As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         While Not o.Bitti
@@ -181,7 +199,7 @@ Public Class TdsBaglanti
                 End While
             End Using
         End Using
-        Dim komut As New MySqlCommand("CALL `" & ad.Replace("`", "``") & "`(" & String.Join(",", adlar.Select(Function(a, i) "@p" & i)) & ")", _maria)
+        Dim komut As New MySqlCommand("CALL " & Tirnakla(ad) & "(" & String.Join(",", adlar.Select(Function(a, i) "@p" & i)) & ")", _maria)
         For i = 0 To adlar.Count - 1
             komut.Parameters.AddWithValue("@p" & i, If(gelen.ContainsKey(adlar(i)), gelen(adlar(i)), DBNull.Value))
         Next
@@ -225,4 +243,55 @@ Public Class TdsBaglanti
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' A name as SQL Server writes it, such as [dbo].[ETIKET], without its schema and brackets.
+    ''' </summary>
+    Private Shared Function Ad(ham As String) As String
+        Return ham.Split("."c).Last.Trim.Trim("["c, "]"c)
+    End Function
+
+    Private Shared Function Tirnakla(ad As String) As String
+        Return "`" & ad.Replace("`", "``") & "`"
+    End Function
+
+    ''' <summary>
+    ''' Bulk load: the column metadata, then ROW tokens up to DONE, inserted into the table that the
+    ''' "insert bulk" batch named, all in one transaction.
+    ''' </summary>
+    Private Sub TopluYukle(veri As Byte())
+        Dim o As New TdsOkuyucu(veri)
+        o.Bayt()
+        Dim sayi = o.U16()
+        Dim turler As New List(Of (Tur As Byte, Uzunluk As Integer, Olcek As Byte))
+        Dim kolonlar As New List(Of String)
+        For i = 1 To sayi
+            o.I32()
+            o.U16()
+            turler.Add(o.TurOku())
+            kolonlar.Add(Tirnakla(o.Metin(o.Bayt())))
+        Next
+        Dim y As New TdsYazici
+        Dim satirlar = 0
+        Try
+            Using islem = _maria.BeginTransaction()
+                Using komut As New MySqlCommand("INSERT INTO " & Tirnakla(_topluTablo) & " (" & String.Join(",", kolonlar) & ") VALUES (" & String.Join(",", kolonlar.Select(Function(k, i) "@p" & i)) & ")", _maria, islem)
+                    While o.Bayt() = &HD1
+                        komut.Parameters.Clear()
+                        For i = 0 To sayi - 1
+                            komut.Parameters.AddWithValue("@p" & i, o.Deger(turler(i)))
+                        Next
+                        komut.ExecuteNonQuery()
+                        satirlar += 1
+                    End While
+                End Using
+                islem.Commit()
+            End Using
+            y.Done(&HFD, &H10, 0, satirlar)
+        Catch ex As MySqlException
+            y.Hata(50000, 16, ex.Message)
+            y.Done(&HFD, 2, 0, 0)
+        End Try
+        Gonder(y)
+    End Sub
 End Class

@@ -53,41 +53,44 @@ Public Class TdsOkuyucu
     ''' Reads a TYPE_INFO and then a value of that type, as an RPC parameter carries it.
     ''' </summary>
     Public Function TurluDeger() As Object
+        Return Deger(TurOku())
+    End Function
+
+    ''' <summary>
+    ''' Reads a TYPE_INFO: the type, its length and the scale of a decimal.
+    ''' </summary>
+    Public Function TurOku() As (Tur As Byte, Uzunluk As Integer, Olcek As Byte)
         Dim tur = Bayt()
         Select Case tur
             Case &H26, &H68, &H6D, &H6F
-                Bayt()
-                Dim n = Bayt()
-                If n = 0 Then Return DBNull.Value
-                Dim b = Baytlar(n)
-                Select Case tur
-                    Case &H68 : Return b(0) <> 0
-                    Case &H6D : Return If(n = 4, CDbl(BitConverter.ToSingle(b, 0)), BitConverter.ToDouble(b, 0))
-                    Case &H6F
-                        If n = 4 Then Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(b, 0)).AddMinutes(BitConverter.ToUInt16(b, 2))
-                        Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, 4) / 0.3))
-                    Case Else
-                        Select Case n
-                            Case 1 : Return CInt(b(0))
-                            Case 2 : Return CInt(BitConverter.ToInt16(b, 0))
-                            Case 4 : Return BitConverter.ToInt32(b, 0)
-                            Case Else : Return BitConverter.ToInt64(b, 0)
-                        End Select
-                End Select
+                Return (tur, Bayt(), 0)
             Case &H6A, &H6C
+                Dim uzunluk = Bayt()
                 Bayt()
-                Bayt()
-                Dim olcek = Bayt()
+                Return (tur, uzunluk, Bayt())
+            Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
+                Dim uzunluk = U16()
+                If tur <> &HA5 AndAlso tur <> &HAD Then Baytlar(5)
+                Return (tur, uzunluk, 0)
+            Case Else
+                Throw New NotSupportedException("TDS type " & tur.ToString("X2") & " is not supported.")
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Reads one value of the type that TurOku read.
+    ''' </summary>
+    Public Function Deger(t As (Tur As Byte, Uzunluk As Integer, Olcek As Byte)) As Object
+        Select Case t.Tur
+            Case &H6A, &H6C
                 Dim n = Bayt()
                 If n = 0 Then Return DBNull.Value
                 Dim isaret = Bayt()
                 Dim m = Baytlar(n - 1).Concat(New Byte(15) {}).ToArray
-                Return New Decimal(BitConverter.ToInt32(m, 0), BitConverter.ToInt32(m, 4), BitConverter.ToInt32(m, 8), isaret = 0, olcek)
+                Return New Decimal(BitConverter.ToInt32(m, 0), BitConverter.ToInt32(m, 4), BitConverter.ToInt32(m, 8), isaret = 0, t.Olcek)
             Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
-                Dim enBuyuk = U16()
-                If tur <> &HA5 AndAlso tur <> &HAD Then Baytlar(5)
                 Dim b As Byte()
-                If enBuyuk = &HFFFF Then
+                If t.Uzunluk = &HFFFF Then
                     If I64() = -1 Then Return DBNull.Value
                     Dim parcalar As New List(Of Byte)
                     Do
@@ -101,13 +104,29 @@ Public Class TdsOkuyucu
                     If n = &HFFFF Then Return DBNull.Value
                     b = Baytlar(n)
                 End If
-                Select Case tur
+                Select Case t.Tur
                     Case &HE7, &HEF : Return Encoding.Unicode.GetString(b)
                     Case &HA7, &HAF : Return Encoding.Latin1.GetString(b)
                     Case Else : Return b
                 End Select
             Case Else
-                Throw New NotSupportedException("TDS type " & tur.ToString("X2") & " is not supported.")
+                Dim n = Bayt()
+                If n = 0 Then Return DBNull.Value
+                Dim b = Baytlar(n)
+                Select Case t.Tur
+                    Case &H68 : Return b(0) <> 0
+                    Case &H6D : Return If(n = 4, CDbl(BitConverter.ToSingle(b, 0)), BitConverter.ToDouble(b, 0))
+                    Case &H6F
+                        If n = 4 Then Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(b, 0)).AddMinutes(BitConverter.ToUInt16(b, 2))
+                        Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, 4) / 0.3))
+                    Case Else
+                        Select Case n
+                            Case 1 : Return CInt(b(0))
+                            Case 2 : Return CInt(BitConverter.ToInt16(b, 0))
+                            Case 4 : Return BitConverter.ToInt32(b, 0)
+                            Case Else : Return BitConverter.ToInt64(b, 0)
+                        End Select
+                End Select
         End Select
     End Function
 End Class
