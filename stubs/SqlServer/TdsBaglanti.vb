@@ -33,7 +33,7 @@ Public Class TdsBaglanti
                         Gonder(y)
                 End Select
             Loop
-        Catch ex As IOException
+        Catch ex As Exception
         Finally
             _maria?.Dispose()
             _istemci.Close()

@@ -68,9 +68,9 @@ Public Class TdsOkuyucu
                 Dim uzunluk = Bayt()
                 Bayt()
                 Return (tur, uzunluk, Bayt())
-            Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
+            Case &HE7
                 Dim uzunluk = U16()
-                If tur <> &HA5 AndAlso tur <> &HAD Then Baytlar(5)
+                Baytlar(5)
                 Return (tur, uzunluk, 0)
             Case Else
                 Throw New NotSupportedException("TDS type " & tur.ToString("X2") & " is not supported.")
@@ -88,7 +88,7 @@ Public Class TdsOkuyucu
                 Dim isaret = Bayt()
                 Dim m = Baytlar(n - 1).Concat(New Byte(15) {}).ToArray
                 Return New Decimal(BitConverter.ToInt32(m, 0), BitConverter.ToInt32(m, 4), BitConverter.ToInt32(m, 8), isaret = 0, t.Olcek)
-            Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
+            Case &HE7
                 Dim b As Byte()
                 If t.Uzunluk = &HFFFF Then
                     If I64() = -1 Then Return DBNull.Value
@@ -104,28 +104,18 @@ Public Class TdsOkuyucu
                     If n = &HFFFF Then Return DBNull.Value
                     b = Baytlar(n)
                 End If
-                Select Case t.Tur
-                    Case &HE7, &HEF : Return Encoding.Unicode.GetString(b)
-                    Case &HA7, &HAF : Return Encoding.Latin1.GetString(b)
-                    Case Else : Return b
-                End Select
+                Return Encoding.Unicode.GetString(b)
             Case Else
                 Dim n = Bayt()
                 If n = 0 Then Return DBNull.Value
                 Dim b = Baytlar(n)
                 Select Case t.Tur
                     Case &H68 : Return b(0) <> 0
-                    Case &H6D : Return If(n = 4, CDbl(BitConverter.ToSingle(b, 0)), BitConverter.ToDouble(b, 0))
-                    Case &H6F
-                        If n = 4 Then Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(b, 0)).AddMinutes(BitConverter.ToUInt16(b, 2))
-                        Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, 4) / 0.3))
+                    Case &H6D : Return BitConverter.ToDouble(b, 0)
+                    Case &H6F : Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, 4) / 0.3))
                     Case Else
-                        Select Case n
-                            Case 1 : Return CInt(b(0))
-                            Case 2 : Return CInt(BitConverter.ToInt16(b, 0))
-                            Case 4 : Return BitConverter.ToInt32(b, 0)
-                            Case Else : Return BitConverter.ToInt64(b, 0)
-                        End Select
+                        If n = 4 Then Return BitConverter.ToInt32(b, 0)
+                        Return BitConverter.ToInt64(b, 0)
                 End Select
         End Select
     End Function
