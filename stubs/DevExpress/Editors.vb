@@ -141,8 +141,9 @@ Namespace DevExpress.XtraEditors
     End Class
 
     ''' <summary>
-    ''' A label; with AllowHtmlString the markup tags of Text are not shown and &lt;br&gt; breaks the
-    ''' line.
+    ''' A label; with AllowHtmlString it draws the markup of Text: &lt;size=N&gt; sets the size in points
+    ''' until &lt;size&gt; or &lt;/size&gt; goes back to the size before, &lt;b&gt; and &lt;/b&gt; turn bold on
+    ''' and off, &lt;color=NAME&gt; draws in that colour until &lt;/color&gt; and &lt;br&gt; starts a new line.
     ''' </summary>
     Public Class LabelControl
         Inherits Label
@@ -150,21 +151,109 @@ Namespace DevExpress.XtraEditors
         Public Property AllowHtmlString As Boolean
         Public ReadOnly Property Appearance As New AppearanceObject
 
-        Public Function GorunenMetin() As String
-            If Not AllowHtmlString Then Return Text
-            Return Regex.Replace(Text.Replace("<br>", vbCrLf), "</?(size|b|color)(=[^>]*)?>", "", RegexOptions.IgnoreCase)
+        ''' <summary>
+        ''' A piece of one line, drawn in one font and colour.
+        ''' </summary>
+        Private Class Parca
+            Public Metin As String
+            Public Yazi As Font
+            Public Renk As Color
+        End Class
+
+        ''' <summary>
+        ''' The lines of Text as pieces, each in the size, weight and colour that its tags set; the
+        ''' label's own font gives the family, and the size where no &lt;size=N&gt; is in force.
+        ''' </summary>
+        Private Function Parcalar() As List(Of List(Of Parca))
+            Dim satirlar As New List(Of List(Of Parca)) From {New List(Of Parca)}
+            Dim boyutlar As New Stack(Of Single), renkler As New Stack(Of Color)
+            Dim boyut = Font.SizeInPoints, kalin = False, renk = ForeColor, sonraki = 0
+            For Each etiket As Match In Regex.Matches(Text & "<br>", "<(/?)(size|b|color|br)(?:=([^>]*))?>", RegexOptions.IgnoreCase)
+                If etiket.Index > sonraki Then
+                    Dim yazi As New Font(Font.FontFamily, boyut, If(kalin, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Point)
+                    satirlar(satirlar.Count - 1).Add(New Parca With {.Metin = Text.Substring(sonraki, etiket.Index - sonraki), .Yazi = yazi, .Renk = renk})
+                End If
+                sonraki = etiket.Index + etiket.Length
+                Dim kapanis = etiket.Groups(1).Value = "/"
+                Select Case etiket.Groups(2).Value.ToLowerInvariant
+                    Case "size"
+                        If Not kapanis AndAlso etiket.Groups(3).Success Then
+                            boyutlar.Push(boyut)
+                            boyut = Single.Parse(etiket.Groups(3).Value, CultureInfo.InvariantCulture)
+                        ElseIf boyutlar.Count > 0 Then
+                            boyut = boyutlar.Pop()
+                        End If
+                    Case "b"
+                        kalin = Not kapanis
+                    Case "color"
+                        If Not kapanis Then
+                            renkler.Push(renk)
+                            renk = Color.FromName(etiket.Groups(3).Value)
+                        ElseIf renkler.Count > 0 Then
+                            renk = renkler.Pop()
+                        End If
+                    Case "br"
+                        satirlar.Add(New List(Of Parca))
+                End Select
+            Next
+            satirlar.RemoveAt(satirlar.Count - 1)
+            Return satirlar
         End Function
 
+        ''' <summary>
+        ''' The height above the baseline of a piece's font.
+        ''' </summary>
+        Private Shared Function Ust(yazi As Font, g As Graphics) As Single
+            Return yazi.GetHeight(g) * yazi.FontFamily.GetCellAscent(yazi.Style) / yazi.FontFamily.GetLineSpacing(yazi.Style)
+        End Function
+
+        ''' <summary>
+        ''' Draws Text, or with AllowHtmlString its lines of pieces side by side on one baseline; the
+        ''' lines are aligned as Appearance.TextOptions says and the block is centred vertically.
+        ''' </summary>
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            Dim bicim = TextFormatFlags.VerticalCenter
-            If Appearance.Options.UseTextOptions Then
-                If Appearance.TextOptions.WordWrap <> WordWrap.NoWrap Then bicim = bicim Or TextFormatFlags.WordBreak
-                Select Case Appearance.Hizalama()
+            Dim hizalama = If(Appearance.Options.UseTextOptions, Appearance.Hizalama(), HorizontalAlignment.Left)
+            If Not AllowHtmlString Then
+                Dim bicim = TextFormatFlags.VerticalCenter
+                If Appearance.Options.UseTextOptions AndAlso Appearance.TextOptions.WordWrap <> WordWrap.NoWrap Then bicim = bicim Or TextFormatFlags.WordBreak
+                Select Case hizalama
                     Case HorizontalAlignment.Center : bicim = bicim Or TextFormatFlags.HorizontalCenter
                     Case HorizontalAlignment.Right : bicim = bicim Or TextFormatFlags.Right
                 End Select
+                TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, ForeColor, bicim)
+                Return
             End If
-            TextRenderer.DrawText(e.Graphics, GorunenMetin(), Font, ClientRectangle, ForeColor, bicim)
+            Dim bicimsiz = CType(StringFormat.GenericTypographic.Clone(), StringFormat)
+            bicimsiz.FormatFlags = bicimsiz.FormatFlags Or StringFormatFlags.MeasureTrailingSpaces
+            Dim satirlar = Parcalar()
+            Dim genislikler As New List(Of Single), ustler As New List(Of Single), yukseklikler As New List(Of Single)
+            For Each satir In satirlar
+                Dim genislik = 0.0F, enUst = 0.0F, enAlt = If(satir.Count = 0, Font.GetHeight(e.Graphics), 0.0F)
+                For Each parca In satir
+                    genislik += e.Graphics.MeasureString(parca.Metin, parca.Yazi, PointF.Empty, bicimsiz).Width
+                    enUst = Math.Max(enUst, Ust(parca.Yazi, e.Graphics))
+                    enAlt = Math.Max(enAlt, parca.Yazi.GetHeight(e.Graphics) - Ust(parca.Yazi, e.Graphics))
+                Next
+                genislikler.Add(genislik)
+                ustler.Add(enUst)
+                yukseklikler.Add(enUst + enAlt)
+            Next
+            Dim y = (ClientSize.Height - yukseklikler.Sum()) / 2
+            For i = 0 To satirlar.Count - 1
+                Dim x = 0.0F
+                Select Case hizalama
+                    Case HorizontalAlignment.Center : x = (ClientSize.Width - genislikler(i)) / 2
+                    Case HorizontalAlignment.Right : x = ClientSize.Width - genislikler(i)
+                End Select
+                For Each parca In satirlar(i)
+                    Using firca As New SolidBrush(parca.Renk)
+                        e.Graphics.DrawString(parca.Metin, parca.Yazi, firca, x, y + ustler(i) - Ust(parca.Yazi, e.Graphics), bicimsiz)
+                    End Using
+                    x += e.Graphics.MeasureString(parca.Metin, parca.Yazi, PointF.Empty, bicimsiz).Width
+                    parca.Yazi.Dispose()
+                Next
+                y += yukseklikler(i)
+            Next
         End Sub
     End Class
 End Namespace
