@@ -152,12 +152,15 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Appearance As New AppearanceObject
 
         ''' <summary>
-        ''' A piece of one line, drawn in one font and colour.
+        ''' A piece of one line, drawn in one font and colour, with its measured width and height above
+        ''' the baseline.
         ''' </summary>
         Private Class Parca
             Public Metin As String
             Public Yazi As Font
             Public Renk As Color
+            Public Genislik As Single
+            Public Ust As Single
         End Class
 
         ''' <summary>
@@ -201,13 +204,6 @@ Namespace DevExpress.XtraEditors
         End Function
 
         ''' <summary>
-        ''' The height above the baseline of a piece's font.
-        ''' </summary>
-        Private Shared Function Ust(yazi As Font, g As Graphics) As Single
-            Return yazi.GetHeight(g) * yazi.FontFamily.GetCellAscent(yazi.Style) / yazi.FontFamily.GetLineSpacing(yazi.Style)
-        End Function
-
-        ''' <summary>
         ''' Draws Text, or with AllowHtmlString its lines of pieces side by side on one baseline; the
         ''' lines are aligned as Appearance.TextOptions says and the block is centred vertically.
         ''' </summary>
@@ -230,9 +226,12 @@ Namespace DevExpress.XtraEditors
             For Each satir In satirlar
                 Dim genislik = 0.0F, enUst = 0.0F, enAlt = If(satir.Count = 0, Font.GetHeight(e.Graphics), 0.0F)
                 For Each parca In satir
-                    genislik += e.Graphics.MeasureString(parca.Metin, parca.Yazi, PointF.Empty, bicimsiz).Width
-                    enUst = Math.Max(enUst, Ust(parca.Yazi, e.Graphics))
-                    enAlt = Math.Max(enAlt, parca.Yazi.GetHeight(e.Graphics) - Ust(parca.Yazi, e.Graphics))
+                    Dim aile = parca.Yazi.FontFamily, yukseklik = parca.Yazi.GetHeight(e.Graphics)
+                    parca.Genislik = e.Graphics.MeasureString(parca.Metin, parca.Yazi, PointF.Empty, bicimsiz).Width
+                    parca.Ust = yukseklik * aile.GetCellAscent(parca.Yazi.Style) / aile.GetLineSpacing(parca.Yazi.Style)
+                    genislik += parca.Genislik
+                    enUst = Math.Max(enUst, parca.Ust)
+                    enAlt = Math.Max(enAlt, yukseklik - parca.Ust)
                 Next
                 genislikler.Add(genislik)
                 ustler.Add(enUst)
@@ -247,9 +246,9 @@ Namespace DevExpress.XtraEditors
                 End Select
                 For Each parca In satirlar(i)
                     Using firca As New SolidBrush(parca.Renk)
-                        e.Graphics.DrawString(parca.Metin, parca.Yazi, firca, x, y + ustler(i) - Ust(parca.Yazi, e.Graphics), bicimsiz)
+                        e.Graphics.DrawString(parca.Metin, parca.Yazi, firca, x, y + ustler(i) - parca.Ust, bicimsiz)
                     End Using
-                    x += e.Graphics.MeasureString(parca.Metin, parca.Yazi, PointF.Empty, bicimsiz).Width
+                    x += parca.Genislik
                     parca.Yazi.Dispose()
                 Next
                 y += yukseklikler(i)
