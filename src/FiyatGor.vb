@@ -233,7 +233,7 @@ Public Class FiyatGor
     End Sub
 
     Private Sub FiyatGor_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        _ini.WriteString("ANA", "FIYAT", FIYAT_AD.EditValue.ToString)
+        _ini.WriteString("ANA", "FIYAT", If(FIYAT_AD.EditValue, 0).ToString)
     End Sub
     ''' <summary>
     ''' A non-numeric input, such as DBNull or an empty string, returns defaultDeger (0 unless
@@ -269,8 +269,10 @@ Public Class FiyatGor
                 i = 100
                 Dim ss() As String = Split(gelen, "+")
                 For q = 0 To UBound(ss)
-                    ' Commas become dots before parsing; text that does not parse counts as 0.
-                    Dim sd As Decimal = CDec_(VirgulToNokta(ss(q)))
+                    ' Commas become dots and the text is read in the invariant culture; text
+                    ' that does not parse counts as 0.
+                    Dim sd As Decimal
+                    Decimal.TryParse(VirgulToNokta(ss(q)), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, sd)
                     If ss(q).Trim <> "" Then
                         If i > 0 Then
                             i = i - ((i / 100) * sd)

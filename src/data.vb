@@ -82,7 +82,7 @@ Public Class data
                     Return ""
                 End Using
             Catch ex As Exception
-
+                Return ""
             End Try
         End Using
     End Function

@@ -50,7 +50,7 @@ Public Class DataTestleri
         Dim dt = fn.DT_data("SELECT YOK FROM STOK_FIYAT_AD")
         Assert.Equal(0, dt.Columns.Count)
         Assert.Equal(0, fn.DT_data("YOK_PROSEDUR", New Hashtable).Columns.Count)
-        Assert.Null(fn.Degerver("SELECT YOK FROM STOK_FIYAT_AD"))
+        Assert.Equal("", fn.Degerver("SELECT YOK FROM STOK_FIYAT_AD"))
         Assert.Equal("", fn.Degerver("YOK_PROSEDUR", New Hashtable))
         Assert.False(fn.kaydet_Satir("DELETE FROM YOK_TABLO"))
     End Sub

@@ -15,6 +15,14 @@ Public Class FormTestleri
             Assert.Equal(0.000000000000001D, form.Yuvarla15(0.0000000000000005D))
             Assert.Equal(0D, form.CDec_(DBNull.Value))
             Assert.Equal(7D, form.CDec_("yok", 7))
+            ' Under Turkish settings the dot groups thousands, yet "10,5" stays 10.5 percent.
+            Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("tr-TR")
+            Try
+                Assert.Equal(10.5D, form.IndirimYuzdesi("10,5"))
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = kultur
+            End Try
         End Using
     End Sub
 
@@ -70,6 +78,11 @@ Public Class FormTestleri
             Dokun(form.LOGO)
             Assert.True(form.IsDisposed OrElse Not form.Visible)
             Assert.Equal("2", New fiyatGor.iniFiles("FIYAT_GOR.INI").GetString("ANA", "FIYAT", "0"))
+        End Using
+        ' With no price list chosen, closing saves "0", which Load reads as none.
+        Using form = FormAc()
+            Dokun(form.LOGO, 6)
+            Assert.Equal("0", New fiyatGor.iniFiles("FIYAT_GOR.INI").GetString("ANA", "FIYAT", ""))
         End Using
     End Sub
 End Class
