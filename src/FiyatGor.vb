@@ -114,8 +114,7 @@ Public Class FiyatGor
     End Sub
     Sub SetSoureTable()
         Dim fn As New data
-        Dim dt As DataTable = fn.data_table_ornegi_olustur("ETIKET")
-        _sourceTable = dt
+        _sourceTable = fn.data_table_ornegi_olustur("ETIKET")
         _sourceTable.Columns.Remove(_sourceTable.Columns("IND"))
     End Sub
     ''' <summary>
@@ -168,7 +167,7 @@ Public Class FiyatGor
             Else
                 BARKODU.Text = ""
                 FIYAT.Text = ""
-                ADI.Text = "Ürün bulunamadı".ToString
+                ADI.Text = "Ürün bulunamadı"
             End If
             BARKOD.Text = Nothing
             Timer1.Enabled = True
@@ -180,8 +179,7 @@ Public Class FiyatGor
     ''' returned text as chained percentages.
     ''' </summary>
     Private Function IskontolarKontrol(ByVal dbl As data, id As Long, fiyatid As Long, carpan As Decimal) As Decimal
-        Dim value As String = dbl.Degerver("ISKONTO_GETIR", New Hashtable From {{"BELGE_YONU", 2}, {"TARIH", Date.Now}, {"CARI", 0}, {"STOK", id}, {"FIYAT_AD", fiyatid}, {"MIKTAR", 1 * carpan}, {"LOKASYON", 0}})
-        Return IndirimYuzdesi(value)
+        Return IndirimYuzdesi(dbl.Degerver("ISKONTO_GETIR", New Hashtable From {{"BELGE_YONU", 2}, {"TARIH", Date.Now}, {"CARI", 0}, {"STOK", id}, {"FIYAT_AD", fiyatid}, {"MIKTAR", carpan}, {"LOKASYON", 0}}))
     End Function
     ''' <summary>
     ''' Any tap other than the third hides the staff column, resets ADET to 1 and restarts the
@@ -212,7 +210,7 @@ Public Class FiyatGor
     End Sub
 
     Private Sub C_Click(sender As Object, e As EventArgs) Handles C.Click
-        ADET.Text = "0".ToString
+        ADET.Text = "0"
     End Sub
     Private Sub LOGO_Click(sender As Object, e As EventArgs) Handles LOGO.Click
         If _clickKapat >= 5 Then
@@ -227,7 +225,7 @@ Public Class FiyatGor
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         BARKODU.Text = ""
         FIYAT.Text = ""
-        ADI.Text = "Ürünün fiyatını görmek için barkodunu okutunuz ".ToString
+        ADI.Text = "Ürünün fiyatını görmek için barkodunu okutunuz "
         Timer1.Enabled = False
         Timer1.Stop()
     End Sub
@@ -251,9 +249,7 @@ Public Class FiyatGor
     ''' one half, takes the floor and scales back.
     ''' </summary>
     Function Yuvarla15(ByVal gelen As Decimal) As Decimal
-        Dim sonuc As Decimal
-        sonuc = CDec(Math.Round((Math.Floor((Convert.ToDouble(gelen) / 0.000000000000001) + 0.5000001) * 0.000000000000001), 15))
-        Return sonuc
+        Return CDec(Math.Round((Math.Floor((Convert.ToDouble(gelen) / 0.000000000000001) + 0.5000001) * 0.000000000000001), 15))
     End Function
     ''' <summary>
     ''' Applies "+"-separated percentages one after another to 100 and returns the total cut. For
@@ -298,6 +294,6 @@ Public Class FiyatGor
     ''' 3600 and gives 36.00. The N2 text is then converted back to Decimal.
     ''' </summary>
     Function YuvarlaSatir(ByVal gelen As Decimal) As Decimal
-        Return CDec((Math.Round((Math.Floor(gelen / CDec_(0.01) + 0.5000001) * CDec_(0.01)), 2).ToString("N" & 2)))
+        Return CDec((Math.Round((Math.Floor(gelen / 0.01D + 0.5000001) * 0.01D), 2).ToString("N2")))
     End Function
 End Class

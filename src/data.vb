@@ -25,8 +25,7 @@ Public Class data
             Catch ex As Exception
                 ' Any failure, including a connection or syntax error, gives a table with no
                 ' columns and no rows, so callers cannot tell it from an empty result by shape.
-                Dim dt As DataTable = New DataTable()
-                Return dt
+                Return New DataTable()
             End Try
         End Using
     End Function
@@ -57,8 +56,7 @@ Public Class data
                     Return ds.Tables(PROCEDURE)
                 End Using
             Catch ex As Exception
-                Dim dt As DataTable = New DataTable()
-                Return dt
+                Return New DataTable()
             End Try
         End Using
     End Function
