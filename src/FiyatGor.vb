@@ -14,7 +14,7 @@ Public Class FiyatGor
     ''' </summary>
     Private ReadOnly _ini As iniFiles = New iniFiles("FIYAT_GOR.INI")
     ''' <summary>
-    ''' Holds the ETIKET column layout with no rows and no IND column; SetSoureTable rebuilds it
+    ''' Holds the ETIKET column layout with no rows and no IND column; SetSourceTable rebuilds it
     ''' before each print.
     ''' </summary>
     Private _sourceTable As DataTable
@@ -62,7 +62,7 @@ Public Class FiyatGor
         ' The rows written below also carry PC_ID 0, so after this delete ETIKET holds only this
         ' print's rows.
         Fnk.kaydet_Satir("DELETE FROM ETIKET WHERE PC_ID =0")
-        SetSoureTable()
+        SetSourceTable()
         ' Clone copies the columns only, so dt1 starts empty.
         dt1 = _sourceTable.Clone
         For i = 0 To dt.Rows.Count - 1
@@ -102,17 +102,17 @@ Public Class FiyatGor
         FIYAT_AD.Properties.ValueMember = "ID"
         ' The first column has width 0 and is not visible, so the dropdown shows only AD.
         FIYAT_AD.Properties.Columns.AddRange(New LookUpColumnInfo() {New LookUpColumnInfo("AD", "ID", 0, DevExpress.Utils.FormatType.Numeric, "", False, DevExpress.Utils.HorzAlignment.Far), New LookUpColumnInfo("AD", "ID", 200, DevExpress.Utils.FormatType.None, "", True, DevExpress.Utils.HorzAlignment.Near)})
-        Dim gr = _ini.GetString("ANA", "FIYAT", "0")
+        Dim kayitliFiyat = _ini.GetString("ANA", "FIYAT", "0")
         ' "0" is the default for a missing key; the lookup then stays empty and shows its NullText
         ' prompt.
-        If gr <> "0" Then
-            FIYAT_AD.EditValue = CLng(gr)
+        If kayitliFiyat <> "0" Then
+            FIYAT_AD.EditValue = CLng(kayitliFiyat)
         End If
         If IO.File.Exists(IO.Path.Combine(Application.StartupPath, "LOGO.JPG")) Then
             LOGO.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "LOGO.JPG"))
         End If
     End Sub
-    Sub SetSoureTable()
+    Sub SetSourceTable()
         Dim fn As New data
         _sourceTable = fn.data_table_ornegi_olustur("ETIKET")
         _sourceTable.Columns.Remove(_sourceTable.Columns("IND"))
@@ -121,7 +121,7 @@ Public Class FiyatGor
     ''' On Enter, looks up the barcode in the chosen price list and shows the barcode, name and
     ''' price. It then clears the input and starts the 30-second timer that resets the display.
     ''' </summary>
-    Private Sub BARKOD_KeyDown_1(sender As Object, e As KeyEventArgs) Handles BARKOD.KeyDown
+    Private Sub BARKOD_KeyDown(sender As Object, e As KeyEventArgs) Handles BARKOD.KeyDown
 
         If e.KeyCode = Keys.Enter Then
             If BARKOD.Text.Trim = "" Then Exit Sub
@@ -137,7 +137,7 @@ Public Class FiyatGor
                 ' The stored discount rules come first; CARPAN is passed as the quantity.
                 Dim indirimOrani As Decimal = IskontolarKontrol(fn, dt.Rows(0)("ID"), FIYAT_AD.EditValue, CDec_(dt.Rows(0)("CARPAN")))
                 If indirimOrani = 0 Then
-                    Dim iskoTextArray As String = dt.Rows(0)("ISKONTO").ToString
+                    Dim iskontoMetni As String = dt.Rows(0)("ISKONTO").ToString
                     ' Example: price 50 and ISKONTO_TUTAR 10 give d = 40 and f = 100 - 4000/50 =
                     ' 20. With ISKONTO "10" this becomes "10+20", which chains to 28 percent.
                     If CDec_(dt.Rows(0)("ISKONTO_TUTAR")) > 0 Then
@@ -146,14 +146,14 @@ Public Class FiyatGor
                         ' division below never divides by zero.
                         If d > 0 Then
                             Dim f As Decimal = Yuvarla15(100 - ((d * 100) / fiyat))
-                            If IndirimYuzdesi(iskoTextArray) = 0 Then
-                                iskoTextArray = f.ToString
+                            If IndirimYuzdesi(iskontoMetni) = 0 Then
+                                iskontoMetni = f.ToString
                             Else
-                                iskoTextArray = iskoTextArray & "+" & f.ToString
+                                iskontoMetni = iskontoMetni & "+" & f.ToString
                             End If
                         End If
                     End If
-                    indirimOrani = IndirimYuzdesi(iskoTextArray)
+                    indirimOrani = IndirimYuzdesi(iskontoMetni)
                 End If
                 If indirimOrani = 0 Then
                     Me.FIYAT.Text = "<size=14><b>Fiyat  <size><size=36><color=Green>" & fiyat.ToString & "</color>" & "<b></size>"
@@ -178,8 +178,8 @@ Public Class FiyatGor
     ''' Passes the stock ID, price list, current time and quantity to ISKONTO_GETIR and reads its
     ''' returned text as chained percentages.
     ''' </summary>
-    Private Function IskontolarKontrol(ByVal dbl As data, id As Long, fiyatid As Long, carpan As Decimal) As Decimal
-        Return IndirimYuzdesi(dbl.Degerver("ISKONTO_GETIR", New Hashtable From {{"BELGE_YONU", 2}, {"TARIH", Date.Now}, {"CARI", 0}, {"STOK", id}, {"FIYAT_AD", fiyatid}, {"MIKTAR", carpan}, {"LOKASYON", 0}}))
+    Private Function IskontolarKontrol(ByVal fn As data, id As Long, fiyatid As Long, carpan As Decimal) As Decimal
+        Return IndirimYuzdesi(fn.Degerver("ISKONTO_GETIR", New Hashtable From {{"BELGE_YONU", 2}, {"TARIH", Date.Now}, {"CARI", 0}, {"STOK", id}, {"FIYAT_AD", fiyatid}, {"MIKTAR", carpan}, {"LOKASYON", 0}}))
     End Function
     ''' <summary>
     ''' Any tap other than the third hides the staff column, resets ADET to 1 and restarts the
@@ -205,7 +205,7 @@ Public Class FiyatGor
     ''' <summary>
     ''' Digits are added as text; the ADET mask (n0, maximum 10000) decides the value.
     ''' </summary>
-    Private Sub R1_Click(sender As Object, e As EventArgs) Handles R0.Click, R1.Click, R2.Click, R3.Click, R4.Click, R5.Click, R6.Click, R7.Click, R8.Click, R9.Click
+    Private Sub Rakam_Click(sender As Object, e As EventArgs) Handles R0.Click, R1.Click, R2.Click, R3.Click, R4.Click, R5.Click, R6.Click, R7.Click, R8.Click, R9.Click
         ADET.Text = ADET.Text & TryCast(sender, Button).Text
     End Sub
 
